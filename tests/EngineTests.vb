@@ -28,8 +28,8 @@ Public Class EngineTests
 			actions.Tables(0).Rows.Add(actionGID, methodName, GetType(EngineTests).AssemblyQualifiedName, methodName)
 			testCase.Tables(1).Rows.Add(testCaseGID, actionGID)
 		Next
-		CType(New BLL.Actions(), IBLL.Actions).Save(session, actions)
-		CType(New BLL.TestCases(), IBLL.TestCases).Save(session, testCase)
+		Call New BLL.Actions().Save(session, actions)
+		Call New BLL.TestCases().Save(session, testCase)
 		Return testCaseGID
 	End Function
 
@@ -58,7 +58,7 @@ Public Class EngineTests
 		list.Tables(0).Rows.Add(listGID, "Smoke")
 		list.Tables(1).Rows.Add(listGID, SaveTestCase(Nothing, "First"))
 		list.Tables(1).Rows.Add(listGID, SaveTestCase(Nothing, "Second"))
-		CType(New BLL.Lists(), IBLL.Lists).Save(session, list)
+		Call New BLL.Lists().Save(session, list)
 		Dim setGID As Guid = Guid.NewGuid()
 		Dim sets As New BE.Sets()
 		sets.Tables(0).Rows.Add(setGID, "Nightly")
