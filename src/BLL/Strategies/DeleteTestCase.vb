@@ -8,8 +8,7 @@ Namespace BLL.Strategies
 		''' Refuses while a list still runs the test case, which it would otherwise run after it is gone.
 		''' </summary>
 		Public Sub PreDelete(session As ESSession, entityGID As Guid) Implements IBLL.Strategies.Delete.PreDelete
-			Dim lists As IBLL.Lists = New Lists()
-			If lists.DoesTestCaseParticipateInList(session, entityGID) Then Throw New InvalidOperationException("A list still runs test case " & entityGID.ToString() & ".")
+			If New Lists().DoesTestCaseParticipateInList(session, entityGID) Then Throw New InvalidOperationException("A list still runs test case " & entityGID.ToString() & ".")
 		End Sub
 
 		Public Sub Delete(session As ESSession, entityGID As Guid) Implements IBLL.Strategies.Delete.Delete
